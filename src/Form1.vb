@@ -144,6 +144,10 @@ Public Class Form1
             Text = Text & " - Trial verze zbývá : " & Konfigurace.TrialPeriod - Konfigurace.TrialDays
         End If
 
+        t = New Thread(AddressOf ServerStart)
+        t.IsBackground = True
+        t.Start()
+
         Dim typ As String = Konfigurace.getKonf("Cidlo")
         ' nacteni typu vahy
         If IsNumeric(typ) Then

@@ -56,4 +56,8 @@ Public Class Skupiny
     Private Sub Skupiny_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
+
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        Me.DialogResult = Windows.Forms.DialogResult.Cancel
+    End Sub
 End Class

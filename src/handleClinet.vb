@@ -10,6 +10,20 @@ Public Class handleClinet
     Sub New(dE As ManualResetEvent)
         Me.doneEvn = dE
     End Sub
+
+    ''' <summary>
+    ''' Odpověď klientovi běží ve vlastním vlákně; po ní se nastaví doneEvn.
+    ''' </summary>
+    Public Sub startClient(ByVal inClientSocket As TcpClient, ByVal clineNo As String)
+        Me.clientSocket = inClientSocket
+        Me.clNo = clineNo
+        Dim resp As New MyResponse(doneEvn)
+        resp.clientSocket = clientSocket
+        resp.clientNo = clNo
+        resp.t = New Thread(AddressOf resp.doChat)
+        resp.t.IsBackground = True
+        resp.t.Start()
+    End Sub
 End Class
 
 Class MyResponse
@@ -87,7 +101,7 @@ Class MyResponse
                         Select Case cmd.ToLower
                             Case Is = "read"
 
-                                rContent = "<?xml version=""1.0"" encoding=""UTF-8""?><data><message>200 OK: " + Now.ToString + "</message><value>" + Form1.GetRespData + "</value></data>"
+                                rContent = "<?xml version=""1.0"" encoding=""UTF-8""?><data><message>200 OK: " + Now.ToString + "</message><value>" + CType(Windows.Forms.Application.OpenForms("Form1"), Form1).GetRespData + "</value></data>"
 
                             Case Else
                         End Select

@@ -1,0 +1,181 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Threading
+Imports Npgsql
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the program's windows on a UI thread of their own, as the program does, and finds and
+''' answers the dialogs and message boxes they open; starts the stand-ins from stubs/.
+''' </summary>
+Public Module Station
+    Public ReadOnly Root As String = FindRoot()
+    Public Const VolPort As String = "/dev/ttyUSB90"
+    Public Const ScalePort As String = "/dev/ttyUSB91"
+
+    Private Function FindRoot() As String
+        Dim d As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until Directory.Exists(Path.Combine(d, "stubs"))
+            d = Path.GetDirectoryName(d.TrimEnd("/"c))
+        Loop
+        Return d
+    End Function
+
+    ''' <summary>Runs work on a new UI thread; the thread ends when work returns.</summary>
+    Public Function RunUI(ByVal work As ThreadStart) As Thread
+        Dim t As New Thread(work)
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        Return t
+    End Function
+
+    ''' <summary>Saves the settings, starts the main window as the program does and waits until
+    ''' it has loaded, answering the messages expected on the way.</summary>
+    Public Function StartMain(ByVal cidlo As Integer, ByVal proto As Integer, ByVal ParamArray messages As String()) As Form1
+        Konfigurace.setKonf("Cidlo", cidlo)
+        Konfigurace.setKonf("Proto", proto)
+        Dim portTaken As Boolean = PortInUse(80)
+        RunUI(Sub() Application.Run(New Form1()))
+        If portTaken Then Answer("port 80")
+        For Each m As String In messages
+            Answer(m)
+        Next
+        Dim f As Form1 = WaitFor(Of Form1)()
+        WaitUntil(Function() Not OnUI(f, Function() f.btn_send.Enabled))
+        Return f
+    End Function
+
+    Public Function SetPorts(ByVal vol As String, ByVal scale As String) As Boolean
+        Return Konfigurace.setKonf("ComVolu", vol) And Konfigurace.setKonf("ComVaha", scale) And Konfigurace.setKonf("PoUstaleni", "N")
+    End Function
+
+    Public Sub Close(ByVal f As Form)
+        If f.IsDisposed Then Exit Sub
+        Try
+            f.Invoke(Sub() f.Close())
+        Catch ex As ObjectDisposedException
+        End Try
+        WaitUntil(Function() Not OpenForms().Contains(f))
+    End Sub
+
+    Public Function PortInUse(ByVal port As Integer) As Boolean
+        Dim l As New TcpListener(IPAddress.Any, port)
+        Try
+            l.Start()
+            l.Stop()
+            Return False
+        Catch ex As SocketException
+            Return True
+        End Try
+    End Function
+
+    Public Function OpenForms() As Form()
+        Try
+            Return Application.OpenForms.Cast(Of Form)().ToArray()
+        Catch ex As InvalidOperationException
+            Return New Form() {}
+        End Try
+    End Function
+
+    Public Function WaitFor(Of T As Form)(Optional ByVal match As Func(Of T, Boolean) = Nothing) As T
+        Dim found As T = Nothing
+        WaitUntil(Function()
+                      found = OpenForms().OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso (match Is Nothing OrElse match(f)))
+                      Return found IsNot Nothing
+                  End Function)
+        Return found
+    End Function
+
+    Public Sub WaitUntil(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 15)
+        Dim limit As Date = Now.AddSeconds(seconds)
+        Do Until condition()
+            If Now > limit Then Throw New TimeoutException("Nedočkali jsme se: " & condition.Method.Name)
+            Thread.Sleep(50)
+        Loop
+    End Sub
+
+    ''' <summary>Waits for a message box whose text holds the words, answers it, returns its text.</summary>
+    Public Function Answer(ByVal words As String, Optional ByVal result As DialogResult = DialogResult.OK) As String
+        Dim box As Form = WaitFor(Of Form)(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso MessageText(f).Contains(words))
+        Dim text As String = MessageText(box)
+        box.BeginInvoke(Sub() box.DialogResult = result)
+        WaitUntil(Function() Not OpenForms().Contains(box))
+        Return text
+    End Function
+
+    Public Function MessageText(ByVal box As Form) As String
+        Return CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box))
+    End Function
+
+    Public Function Messages() As String()
+        Return OpenForms().Where(Function(f) f.GetType().Name = "MessageBoxForm").Select(AddressOf MessageText).ToArray()
+    End Function
+
+    Public Sub Click(ByVal b As Button)
+        b.BeginInvoke(Sub() b.PerformClick())
+    End Sub
+
+    Public Function OnUI(Of R)(ByVal c As Control, ByVal f As Func(Of R)) As R
+        Return CType(c.Invoke(f), R)
+    End Function
+
+    Public Sub SetText(ByVal c As Control, ByVal text As String)
+        c.Invoke(Sub() c.Text = text)
+    End Sub
+
+    Public Function Readings(ByVal f As Form1) As String
+        Return OnUI(f, Function() f.GetRespData)
+    End Function
+
+    ''' <summary>Starts a stand-in from stubs/ (built beside the tests); its console is ours.</summary>
+    Public Function StartStub(ByVal name As String, ByVal ParamArray args As String()) As Process
+        Dim exe As String = Path.Combine(Root, "stubs", name, "bin", "Debug", "net48", name & ".exe")
+        Dim psi As New ProcessStartInfo("mono", """" & exe & """ " & String.Join(" ", args))
+        psi.UseShellExecute = False
+        psi.RedirectStandardInput = True
+        psi.RedirectStandardOutput = True
+        Dim p As Process = Process.Start(psi)
+        p.StandardOutput.ReadLine()
+        Return p
+    End Function
+
+    Public Sub StopStub(ByVal p As Process)
+        If Not p.HasExited Then p.Kill()
+        p.WaitForExit()
+    End Sub
+
+    Public Function StartService() As Process
+        Dim p As Process = StartStub("VolumetryService")
+        Return p
+    End Function
+
+    Public Function ServiceRecords() As String()
+        Dim f As String = Path.Combine(Root, "stubs", "VolumetryService", "bin", "Debug", "net48", "zaznamy.txt")
+        If Not File.Exists(f) Then Return New String() {}
+        Return File.ReadAllLines(f)
+    End Function
+
+    ''' <summary>The rows of the local database, newest last, as "ean;popis;grp;x;y;z;hmot;errMess;pkg".</summary>
+    Public Function Rows() As List(Of String)
+        Dim list As New List(Of String)
+        Using conn As New NpgsqlConnection(database.ConnString)
+            conn.Open()
+            Using cmd As New NpgsqlCommand("SELECT ean, popis, grp, x, y, z, hmot, errMess, pkg FROM volumetrie ORDER BY id", conn)
+                Using r As NpgsqlDataReader = cmd.ExecuteReader()
+                    While r.Read()
+                        Dim cells As New List(Of String)
+                        For i As Integer = 0 To r.FieldCount - 1
+                            cells.Add(r.GetValue(i).ToString())
+                        Next
+                        list.Add(String.Join(";", cells))
+                    End While
+                End Using
+            End Using
+        End Using
+        Return list
+    End Function
+End Module
