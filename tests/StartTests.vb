@@ -19,7 +19,11 @@ Public Class StartTests
         Dim installed As Double = (Date.UtcNow.AddDays(-31) - New Date(1970, 1, 1)).TotalSeconds
         Assert.True(New Simplecrypto().EncrytpLic("trial:" & installed.ToString()))
         Try
-            Dim ui As Threading.Thread = RunUI(Sub() Application.Run(New Form1()))
+            Dim main As Form1 = Nothing
+            Dim ui As Threading.Thread = RunUI(Sub()
+                                                   main = New Form1()
+                                                   Application.Run(main)
+                                               End Sub)
             Answer("trial verze již vypršela")
             Dim lic As Licence = WaitFor(Of Licence)()
             Assert.NotEqual("", OnUI(lic, Function() lic.klic.Text))
@@ -31,6 +35,7 @@ Public Class StartTests
             Next
             Click(lic.Button4)
             Assert.True(ui.Join(15000))
+            main.Dispose()
         Finally
             File.Delete(licence)
         End Try

@@ -36,15 +36,20 @@ Public Module Station
     ''' <summary>Saves the settings, starts the main window as the program does and waits until
     ''' it has loaded, answering the messages expected on the way.</summary>
     Public Function StartMain(ByVal cidlo As Integer, ByVal proto As Integer, ByVal ParamArray messages As String()) As Form1
+        CloseAll()
         Konfigurace.setKonf("Cidlo", cidlo)
         Konfigurace.setKonf("Proto", proto)
-        Dim portTaken As Boolean = PortInUse(80)
-        RunUI(Sub() Application.Run(New Form1()))
+        Dim portTaken As Boolean = PortInUse(80) And Not messages.Any(Function(m) m.Contains("port 80"))
+        Dim f As Form1 = Nothing
+        RunUI(Sub()
+                  f = New Form1()
+                  Application.Run(f)
+              End Sub)
         If portTaken Then Answer("port 80")
         For Each m As String In messages
             Answer(m)
         Next
-        Dim f As Form1 = WaitFor(Of Form1)()
+        WaitUntil(Function() f IsNot Nothing AndAlso f.Visible)
         WaitUntil(Function() Not OnUI(f, Function() f.btn_send.Enabled))
         Return f
     End Function
@@ -62,6 +67,30 @@ Public Module Station
         WaitUntil(Function() Not OpenForms().Contains(f))
     End Sub
 
+    ''' <summary>Closes what an earlier test left open, newest first.</summary>
+    Public Sub CloseAll()
+        WaitUntil(Function()
+                      Dim open As Form() = OpenForms()
+                      If open.Length = 0 Then Return True
+                      Dim f As Form = open.Last()
+                      Try
+                          If f.GetType().Name = "MessageBoxForm" Then f.BeginInvoke(Sub() f.DialogResult = DialogResult.Cancel) Else f.BeginInvoke(Sub() f.Close())
+                      Catch ex As Exception
+                      End Try
+                      Thread.Sleep(200)
+                      Return False
+                  End Function)
+    End Sub
+
+    Public Function ButtonNamed(ByVal parent As Control, ByVal text As String) As Button
+        For Each c As Control In parent.Controls
+            If TypeOf c Is Button AndAlso c.Text = text Then Return c
+            Dim inner As Button = ButtonNamed(c, text)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
     Public Function PortInUse(ByVal port As Integer) As Boolean
         Dim l As New TcpListener(IPAddress.Any, port)
         Try
@@ -74,11 +103,13 @@ Public Module Station
     End Function
 
     Public Function OpenForms() As Form()
-        Try
-            Return Application.OpenForms.Cast(Of Form)().ToArray()
-        Catch ex As InvalidOperationException
-            Return New Form() {}
-        End Try
+        Do
+            Try
+                Return Application.OpenForms.Cast(Of Form)().ToArray()
+            Catch ex As InvalidOperationException
+                ' The list changed while it was read.
+            End Try
+        Loop
     End Function
 
     Public Function WaitFor(Of T As Form)(Optional ByVal match As Func(Of T, Boolean) = Nothing) As T
@@ -93,7 +124,7 @@ Public Module Station
     Public Sub WaitUntil(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 15)
         Dim limit As Date = Now.AddSeconds(seconds)
         Do Until condition()
-            If Now > limit Then Throw New TimeoutException("Nedočkali jsme se: " & condition.Method.Name)
+            If Now > limit Then Throw New TimeoutException("Nedočkali jsme se; otevřeno: " & String.Join(" | ", OpenForms().Select(Function(f) f.GetType().Name & " " & f.Text)) & " | zprávy: " & String.Join(" | ", Messages()))
             Thread.Sleep(50)
         Loop
     End Sub
@@ -116,6 +147,7 @@ Public Module Station
     End Function
 
     Public Sub Click(ByVal b As Button)
+        WaitUntil(Function() OnUI(b, Function() b.CanSelect))
         b.BeginInvoke(Sub() b.PerformClick())
     End Sub
 
@@ -131,15 +163,18 @@ Public Module Station
         Return OnUI(f, Function() f.GetRespData)
     End Function
 
-    ''' <summary>Starts a stand-in from stubs/ (built beside the tests); its console is ours.</summary>
+    ''' <summary>Starts a stand-in from stubs/ (built beside the tests); its console input is ours,
+    ''' its output goes to NAME.log beside it.</summary>
     Public Function StartStub(ByVal name As String, ByVal ParamArray args As String()) As Process
-        Dim exe As String = Path.Combine(Root, "stubs", name, "bin", "Debug", "net48", name & ".exe")
-        Dim psi As New ProcessStartInfo("mono", """" & exe & """ " & String.Join(" ", args))
+        Dim dir As String = Path.Combine(Root, "stubs", name, "bin", "Debug", "net48")
+        Dim log As String = Path.Combine(dir, name & ".log")
+        File.Delete(log)
+        Dim psi As New ProcessStartInfo("sh", "-c 'exec mono " & name & ".exe " & String.Join(" ", args) & " > " & name & ".log 2>&1'")
+        psi.WorkingDirectory = dir
         psi.UseShellExecute = False
         psi.RedirectStandardInput = True
-        psi.RedirectStandardOutput = True
         Dim p As Process = Process.Start(psi)
-        p.StandardOutput.ReadLine()
+        WaitUntil(Function() File.Exists(log) AndAlso New FileInfo(log).Length > 0)
         Return p
     End Function
 
@@ -149,8 +184,7 @@ Public Module Station
     End Sub
 
     Public Function StartService() As Process
-        Dim p As Process = StartStub("VolumetryService")
-        Return p
+        Return StartStub("VolumetryService")
     End Function
 
     Public Function ServiceRecords() As String()

@@ -1,0 +1,92 @@
+Public Class ServiceTests
+
+    Private Sub LookUp(ByVal f As Form1, ByVal ean As String)
+        SetText(f.EAN, ean)
+        Click(f.Button1)
+    End Sub
+
+    Private Sub Choose(Of T As Form)(ByVal text As String)
+        Dim dlg As T = WaitFor(Of T)()
+        Click(OnUI(dlg, Function() ButtonNamed(dlg, text)))
+        WaitUntil(Function() Not OpenForms().Contains(dlg))
+    End Sub
+
+    <Fact>
+    Public Sub Hledat_ShowsNameAndOffersGroupsAndPackaging()
+        Dim service As Process = StartService()
+        Try
+            SetPorts(VolPort, ScalePort)
+            Dim f As Form1 = StartMain(0, 0)
+            LookUp(f, "8594001234567")
+            Choose(Of Skupiny)("B2")
+            Choose(Of Baleni)("PAL")
+            WaitUntil(Function() OnUI(f, Function() f.btn_send.Enabled))
+            Assert.Equal({"Rychlovarná konvice 1,7 l", "B2", "PAL"}, OnUI(f, Function() {f.polname.Text, f.polskup.Text, f.polpack.Text}))
+            Close(f)
+        Finally
+            StopStub(service)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Odeslat_SendsTheWindowsReadings_AndLogsTheRow()
+        Dim service As Process = StartService()
+        Try
+            SetPorts(VolPort, ScalePort)
+            Dim recordCount As Integer = ServiceRecords().Length
+            Dim rowCount As Integer = Rows().Count
+            Dim f As Form1 = StartMain(0, 0)
+            LookUp(f, "4006381333931")
+            Choose(Of Skupiny)("A1")
+            Choose(Of Baleni)("OBL")
+            WaitUntil(Function() OnUI(f, Function() f.btn_send.Enabled))
+            SetText(f.X_, "304")
+            SetText(f.Y_, "204.5")
+            SetText(f.Z_, "2")
+            SetText(f.hm_, "0,125")
+            Click(f.btn_send)
+            WaitUntil(Function() Rows().Count = rowCount + 1)
+            Assert.EndsWith(";4006381333931;300;200,5;2;0,125;A1;OBL", ServiceRecords()(recordCount))
+            Assert.Equal("4006381333931;Zvýrazňovač žlutý;A1;300;200,5;2;0,125;;OBL", Rows().Last())
+            Assert.Equal({"", "", "", "OBL"}, OnUI(f, Function() {f.EAN.Text, f.polname.Text, f.polskup.Text, f.polpack.Text}))
+            Assert.False(OnUI(f, Function() f.btn_send.Enabled))
+            Close(f)
+        Finally
+            StopStub(service)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LookupAndSend_Errors()
+        Dim service As Process = StartService()
+        Try
+        SetPorts(VolPort, ScalePort)
+        Dim f As Form1 = StartMain(0, 0)
+        LookUp(f, "012345678905")
+        Choose(Of Skupiny)("Konec")
+        Choose(Of Baleni)("Konec")
+        Assert.Equal({"0012345678905", "Stolní lampa LED", "", ""}, OnUI(f, Function() {f.EAN.Text, f.polname.Text, f.polskup.Text, f.polpack.Text}))
+        Assert.False(OnUI(f, Function() f.btn_send.Enabled))
+
+        LookUp(f, "12")
+        Answer("Vložte prosím EAN")
+        SetText(f.polname, "")
+        LookUp(f, "8590000000000")
+        WaitUntil(Function() OnUI(f, Function() f.EAN.Focused))
+        Assert.Empty(Messages())
+        Assert.Equal("", OnUI(f, Function() f.polname.Text))
+
+        StopStub(service)
+        LookUp(f, "8594001234567")
+        Answer("Chybná nebo žádná odpověď serveru")
+
+        f.Invoke(Sub() f.btn_send.Enabled = True)
+        SetText(f.X_, "abc")
+        Click(f.btn_send)
+        Answer("Hodnota X není číslo")
+        Close(f)
+        Finally
+            StopStub(service)
+        End Try
+    End Sub
+End Class
