@@ -36,7 +36,7 @@ Public Class HttpTests
             Assert.Contains("Content-Length: " & Encoding.UTF8.GetByteCount(Body(reply)) & vbCrLf, reply)
             Assert.Contains("<value>1,250;300;200;150</value>", Body(reply))
         Next
-        Close(f)
+        CloseAll()
     End Sub
 
     <Fact>
@@ -45,7 +45,7 @@ Public Class HttpTests
         Assert.Contains("<message>404 Error</message>", Request("GET /jine.xml HTTP/1.1" & vbCrLf & vbCrLf))
         Assert.Equal("", Request("GET /read.xml" & vbCrLf & vbCrLf))
         Assert.Contains("<value>1,250;300;200;150</value>", Request("GET /read.xml HTTP/1.1" & vbCrLf & vbCrLf))
-        Close(f)
+        CloseAll()
     End Sub
 
     <Fact>
@@ -55,7 +55,8 @@ Public Class HttpTests
         If Not taken Then own.Start()
         Try
             SetPorts(VolPort, ScalePort)
-            Close(StartMain(0, 0, "Nelze spustit službu server, port 80 je obsazen"))
+            StartMain(0, 0, "Nelze spustit službu server, port 80 je obsazen")
+            CloseAll()
         Finally
             If Not taken Then own.Stop()
         End Try

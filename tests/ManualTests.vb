@@ -34,7 +34,7 @@ Public Class ManualTests
         Assert.Equal({"8594001234567", "304", "204", "154", "1,25"}, {row(0), row(3), row(4), row(5), row(6)})
         Assert.NotEqual("", row(7))
         Assert.Equal("", OnUI(f, Function() f.EAN.Text))
-        Close(f)
+        CloseAll()
     End Sub
 
     <Fact>
@@ -54,6 +54,6 @@ Public Class ManualTests
         Click(r.Button14)
         Answer("Vložte prosím zboží.")
         Assert.Equal(before, Rows().Count)
-        Close(f)
+        CloseAll()
     End Sub
 End Class

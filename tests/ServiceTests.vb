@@ -22,7 +22,7 @@ Public Class ServiceTests
             Choose(Of Baleni)("PAL")
             WaitUntil(Function() OnUI(f, Function() f.btn_send.Enabled))
             Assert.Equal({"Rychlovarná konvice 1,7 l", "B2", "PAL"}, OnUI(f, Function() {f.polname.Text, f.polskup.Text, f.polpack.Text}))
-            Close(f)
+            CloseAll()
         Finally
             StopStub(service)
         End Try
@@ -50,7 +50,7 @@ Public Class ServiceTests
             Assert.Equal("4006381333931;Zvýrazňovač žlutý;A1;300;200,5;2;0,125;;OBL", Rows().Last())
             Assert.Equal({"", "", "", "OBL"}, OnUI(f, Function() {f.EAN.Text, f.polname.Text, f.polskup.Text, f.polpack.Text}))
             Assert.False(OnUI(f, Function() f.btn_send.Enabled))
-            Close(f)
+            CloseAll()
         Finally
             StopStub(service)
         End Try
@@ -84,7 +84,7 @@ Public Class ServiceTests
         SetText(f.X_, "abc")
         Click(f.btn_send)
         Answer("Hodnota X není číslo")
-        Close(f)
+        CloseAll()
         Finally
             StopStub(service)
         End Try

@@ -11,7 +11,7 @@ Public Class StartTests
         Assert.Contains("Trial verze zbývá : 30", OnUI(f, Function() f.Text))
         Assert.True(File.Exists(licence))
         Assert.Empty(Messages())
-        Close(f)
+        CloseAll()
     End Sub
 
     <Fact>

@@ -35,8 +35,11 @@ Public Module Station
 
     ''' <summary>Saves the settings, starts the main window as the program does and waits until
     ''' it has loaded, answering the messages expected on the way.</summary>
+    Private ReadOnly started As New List(Of Form1)
+
     Public Function StartMain(ByVal cidlo As Integer, ByVal proto As Integer, ByVal ParamArray messages As String()) As Form1
         CloseAll()
+        SerialNotice.Start()
         Konfigurace.setKonf("Cidlo", cidlo)
         Konfigurace.setKonf("Proto", proto)
         Dim portTaken As Boolean = PortInUse(80) And Not messages.Any(Function(m) m.Contains("port 80"))
@@ -50,6 +53,7 @@ Public Module Station
             Answer(m)
         Next
         WaitUntil(Function() f IsNot Nothing AndAlso f.Visible)
+        started.Add(f)
         WaitUntil(Function() Not OnUI(f, Function() f.btn_send.Enabled))
         Return f
     End Function
@@ -58,20 +62,19 @@ Public Module Station
         Return Konfigurace.setKonf("ComVolu", vol) And Konfigurace.setKonf("ComVaha", scale) And Konfigurace.setKonf("PoUstaleni", "N")
     End Function
 
-    Public Sub Close(ByVal f As Form)
-        If f.IsDisposed Then Exit Sub
-        Try
-            f.Invoke(Sub() f.Close())
-        Catch ex As ObjectDisposedException
-        End Try
-        WaitUntil(Function() Not OpenForms().Contains(f))
-    End Sub
-
     ''' <summary>Closes what an earlier test left open, newest first.</summary>
     Public Sub CloseAll()
         WaitUntil(Function()
                       Dim open As Form() = OpenForms()
-                      If open.Length = 0 Then Return True
+                      If open.Length = 0 Then
+                          ' A closed window's process would have ended and let its ports go.
+                          For Each old As Form1 In started
+                              If old.VolSerial IsNot Nothing Then old.VolSerial.Close()
+                              If old.ScaleSerial IsNot Nothing Then old.ScaleSerial.Close()
+                          Next
+                          started.Clear()
+                          Return True
+                      End If
                       Dim f As Form = open.Last()
                       Try
                           If f.GetType().Name = "MessageBoxForm" Then f.BeginInvoke(Sub() f.DialogResult = DialogResult.Cancel) Else f.BeginInvoke(Sub() f.Close())
@@ -90,6 +93,18 @@ Public Module Station
         Next
         Return Nothing
     End Function
+
+    ''' <summary>Reads away what a stopped device left on its port for the next window.</summary>
+    Private Sub Drain(ByVal port As String)
+        Using sp As New IO.Ports.SerialPort(port)
+            sp.Open()
+            For i As Integer = 1 To 20
+                Thread.Sleep(300)
+                If sp.BytesToRead = 0 Then Exit For
+                sp.DiscardInBuffer()
+            Next
+        End Using
+    End Sub
 
     Public Function PortInUse(ByVal port As Integer) As Boolean
         Dim l As New TcpListener(IPAddress.Any, port)
@@ -181,6 +196,8 @@ Public Module Station
     Public Sub StopStub(ByVal p As Process)
         If Not p.HasExited Then p.Kill()
         p.WaitForExit()
+        Drain(VolPort)
+        Drain(ScalePort)
     End Sub
 
     Public Function StartService() As Process

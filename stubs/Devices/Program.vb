@@ -95,22 +95,18 @@ Module Program
         Loop
     End Sub
 
-    ' Laser: "C" calibrates, "S" measures; each answers with the sizes.
+    ' Laser: "C" calibrates, "S" measures; each answers with the sizes half a second later.
     Private Sub VolumeCommands(ByVal volIn As Stream, ByVal volOut As Stream)
         Do
             Dim c As Integer = volIn.ReadByte()
             If c < 0 Then Exit Do
-            If Setting(cidloOption, "Cidlo") <> "1" Then Continue Do
-            If c = Asc("C") Then
-                If calibrationError Then
-                    calibrationError = False
-                    Send(volOut, "Cali X=Error Y=Error Z=Error " & vbCr)
-                Else
-                    Send(volOut, "Cali " & Sizes("=") & " " & vbCr)
-                End If
-            ElseIf c = Asc("S") Then
-                Send(volOut, "Size " & Sizes("=") & " " & vbCr)
-            End If
+            If Setting(cidloOption, "Cidlo") <> "1" OrElse (c <> Asc("C") And c <> Asc("S")) Then Continue Do
+            Console.WriteLine("laser: " & ChrW(c))
+            Dim reply As String = If(c = Asc("S"), "Size ", "Cali ") & Sizes("=") & " " & vbCr
+            If c = Asc("C") And calibrationError Then reply = "Cali X=Error Y=Error Z=Error " & vbCr
+            calibrationError = calibrationError And c <> Asc("C")
+            Thread.Sleep(500)
+            Send(volOut, reply)
         Loop
     End Sub
 
@@ -125,6 +121,7 @@ Module Program
             If cmd.Count < 4 OrElse cmd(0) <> Asc("#") OrElse c <> 10 Then Continue Do
             If Setting(protoOption, "Proto") <> "1" Then Continue Do
             If cmd(2) = &H1C Then
+                Console.WriteLine("scale: decimal places")
                 Send(scaleOut, "DP3" & vbCr)
             ElseIf cmd(2) = &H10 Then
                 Send(scaleOut, "+" & CInt(Math.Abs(weight) * 1000).ToString("00000") & "kg" & vbCr)
