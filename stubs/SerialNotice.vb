@@ -1,18 +1,11 @@
 ' Stand-in for the serial driver's notice of received data: Mono's SerialPort never raises
 ' DataReceived. Compiled into the program only when it isn't built on Windows. From the program's
-' start, each open SerialPort of the open forms that holds unread bytes gets DataReceived raised
-' (through Mono's internal OnDataReceived) on a worker thread of its own, the way Windows does.
+' start (stubs/MonoStart.vb), each open SerialPort of the open forms that holds unread bytes gets
+' DataReceived raised (through Mono's internal OnDataReceived) on a worker thread of its own, the
+' way Windows does.
 Imports System.IO.Ports
 Imports System.Reflection
 Imports System.Threading
-
-Namespace My
-    Partial Friend Class MyApplication
-        Private Sub SerialNotice_Startup(sender As Object, e As ApplicationServices.StartupEventArgs) Handles Me.Startup
-            SerialNotice.Start()
-        End Sub
-    End Class
-End Namespace
 
 Public Module SerialNotice
     Private ReadOnly watched As New List(Of SerialPort)

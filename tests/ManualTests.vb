@@ -9,7 +9,6 @@ Public Class ManualTests
         For Each k As Char In keys
             Dim b As Button = OnUI(r, Function() r.Controls.OfType(Of Button)().First(Function(x) CStr(x.Tag) = k And x.Text = k))
             Click(b)
-            WaitUntil(Function() True)
         Next
     End Sub
 

@@ -39,7 +39,7 @@ Public Module Station
 
     Public Function StartMain(ByVal cidlo As Integer, ByVal proto As Integer, ByVal ParamArray messages As String()) As Form1
         CloseAll()
-        SerialNotice.Start()
+        MonoStart.Prepare()
         Konfigurace.setKonf("Cidlo", cidlo)
         Konfigurace.setKonf("Proto", proto)
         Dim portTaken As Boolean = PortInUse(80) And Not messages.Any(Function(m) m.Contains("port 80"))
