@@ -36,10 +36,7 @@ Public Class DeviceTests
             Feed(devices, "254 124 3 2.5")
             WaitUntil(Function() Sizes(f) = "250;120;3" And OnUI(f, Function() f.hm_.Text) = "2,500")
             Dim recordCount As Integer = ServiceRecords().Length
-            SetText(f.EAN, "8591234567893")
-            Click(f.Button1)
-            Click(OnUI(WaitFor(Of Skupiny)(), Function() ButtonNamed(OpenForms().OfType(Of Skupiny)().First(), "K")))
-            Click(OnUI(WaitFor(Of Baleni)(), Function() ButtonNamed(OpenForms().OfType(Of Baleni)().First(), "KRT")))
+            LookUp(f, "8591234567893", "K", "KRT")
             WaitUntil(Function() OnUI(f, Function() f.btn_send.Enabled))
             Click(f.btn_send)
             WaitUntil(Function() ServiceRecords().Length = recordCount + 1)

@@ -1,25 +1,12 @@
 Public Class ServiceTests
 
-    Private Sub LookUp(ByVal f As Form1, ByVal ean As String)
-        SetText(f.EAN, ean)
-        Click(f.Button1)
-    End Sub
-
-    Private Sub Choose(Of T As Form)(ByVal text As String)
-        Dim dlg As T = WaitFor(Of T)()
-        Click(OnUI(dlg, Function() ButtonNamed(dlg, text)))
-        WaitUntil(Function() Not OpenForms().Contains(dlg))
-    End Sub
-
     <Fact>
     Public Sub Hledat_ShowsNameAndOffersGroupsAndPackaging()
         Dim service As Process = StartService()
         Try
             SetPorts(VolPort, ScalePort)
             Dim f As Form1 = StartMain(0, 0)
-            LookUp(f, "8594001234567")
-            Choose(Of Skupiny)("B2")
-            Choose(Of Baleni)("PAL")
+            LookUp(f, "8594001234567", "B2", "PAL")
             WaitUntil(Function() OnUI(f, Function() f.btn_send.Enabled))
             Assert.Equal({"Rychlovarná konvice 1,7 l", "B2", "PAL"}, OnUI(f, Function() {f.polname.Text, f.polskup.Text, f.polpack.Text}))
             CloseAll()
@@ -36,9 +23,7 @@ Public Class ServiceTests
             Dim recordCount As Integer = ServiceRecords().Length
             Dim rowCount As Integer = Rows().Count
             Dim f As Form1 = StartMain(0, 0)
-            LookUp(f, "4006381333931")
-            Choose(Of Skupiny)("A1")
-            Choose(Of Baleni)("OBL")
+            LookUp(f, "4006381333931", "A1", "OBL")
             WaitUntil(Function() OnUI(f, Function() f.btn_send.Enabled))
             SetText(f.X_, "304")
             SetText(f.Y_, "204.5")
@@ -62,9 +47,7 @@ Public Class ServiceTests
         Try
         SetPorts(VolPort, ScalePort)
         Dim f As Form1 = StartMain(0, 0)
-        LookUp(f, "012345678905")
-        Choose(Of Skupiny)("Konec")
-        Choose(Of Baleni)("Konec")
+        LookUp(f, "012345678905", "Konec", "Konec")
         Assert.Equal({"0012345678905", "Stolní lampa LED", "", ""}, OnUI(f, Function() {f.EAN.Text, f.polname.Text, f.polskup.Text, f.polpack.Text}))
         Assert.False(OnUI(f, Function() f.btn_send.Enabled))
 

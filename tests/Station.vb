@@ -33,10 +33,10 @@ Public Module Station
         Return t
     End Function
 
-    ''' <summary>Saves the settings, starts the main window as the program does and waits until
-    ''' it has loaded, answering the messages expected on the way.</summary>
     Private ReadOnly started As New List(Of Form1)
 
+    ''' <summary>Saves the settings, starts the main window as the program does and waits until
+    ''' it has loaded, answering the messages expected on the way.</summary>
     Public Function StartMain(ByVal cidlo As Integer, ByVal proto As Integer, ByVal ParamArray messages As String()) As Form1
         CloseAll()
         MonoStart.Prepare()
@@ -104,6 +104,20 @@ Public Module Station
                 sp.DiscardInBuffer()
             Next
         End Using
+    End Sub
+
+    ''' <summary>Looks the EAN up (Hledat) and picks a group and a packaging in the dialogs.</summary>
+    Public Sub LookUp(ByVal f As Form1, ByVal ean As String, Optional ByVal group As String = Nothing, Optional ByVal pack As String = Nothing)
+        SetText(f.EAN, ean)
+        Click(f.Button1)
+        If group IsNot Nothing Then Choose(Of Skupiny)(group)
+        If pack IsNot Nothing Then Choose(Of Baleni)(pack)
+    End Sub
+
+    Public Sub Choose(Of T As Form)(ByVal text As String)
+        Dim dlg As T = WaitFor(Of T)()
+        Click(OnUI(dlg, Function() ButtonNamed(dlg, text)))
+        WaitUntil(Function() Not OpenForms().Contains(dlg))
     End Sub
 
     Public Function PortInUse(ByVal port As Integer) As Boolean
