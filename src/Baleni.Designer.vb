@@ -55,6 +55,7 @@ Partial Class Baleni
         '
         'Panel1
         '
+        Me.Panel1.AutoScroll = True
         Me.Panel1.Location = New System.Drawing.Point(10, 7)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(608, 293)

@@ -36,7 +36,7 @@ Public Class Baleni
                 .FlatStyle = Windows.Forms.FlatStyle.Flat
                 .Location = New Point(ix, iy)
                 ix += 80
-                If ix > Panel1.Width Then
+                If ix + 80 > Panel1.Width Then
                     ix = 0
                     iy += 80
                 End If
@@ -52,6 +52,8 @@ Public Class Baleni
         End If
     End Sub
     Private Sub Skupiny_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' ShowDialog clears the result set in New, so an empty list closes the dialog here.
+        If PackArr Is Nothing OrElse PackArr.Length < 1 Then Me.DialogResult = Windows.Forms.DialogResult.Cancel
 
     End Sub
 

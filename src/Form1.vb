@@ -90,6 +90,7 @@ Public Class Form1
                 Dim packinfo As String() = MyService.GetPackagingTypes(EAN.Text.Trim)
 
                 If packinfo Is Nothing Then
+                    MyService.Close()
                     MsgBox("Chybná nebo žádná odpověď serveru", MsgBoxStyle.Critical, "Chyba komunikace")
                     Exit Sub
                 End If
@@ -108,6 +109,7 @@ Public Class Form1
             MyService.Close()
 
         Catch ex As Exception
+            MyService.Abort()
             MsgBox("Chybná nebo žádná odpověď serveru", MsgBoxStyle.Critical, "Chyba komunikace")
         End Try
         EAN.Focus()
@@ -222,6 +224,7 @@ Public Class Form1
             MyService.Open()
             MyService.Close()
         Catch cEx As Exception
+            MyService.Abort()
             MsgBox(cEx.Message & vbCr & vbCr & Environment.StackTrace)
         End Try
 
@@ -239,7 +242,11 @@ Public Class Form1
             ' point is set before the command is written because DataReceived runs on another
             ' thread and may handle the reply before the next line executes.
             point = True
-            ScaleSerial.Write(cmdCarka)
+            Try
+                ScaleSerial.Write(cmdCarka)
+            Catch excp As Exception
+
+            End Try
         End If
 
         btn_send.Enabled = False
@@ -283,43 +290,47 @@ Public Class Form1
 
         ' POKUD VAHA PODPORUJE PROTOKOL MT-SICS
         If ComProto = 1 Then
-            Dim indata As String = sp.ReadExisting
+            Try
+                Dim indata As String = sp.ReadExisting
 
-            If point Then
-                Dim pdata() As String = indata.Split(vbCr)
+                If point Then
+                    Dim pdata() As String = indata.Split(vbCr)
 
-                ' The first line of the reply, with its first two characters dropped, must be
-                ' numeric. It becomes the number of decimal places, and clearing point makes every
-                ' later reply parse as weight.
-                If IsNumeric(pdata(0).Substring(2)) Then
-                    ' nastaveni metodou nastaveni carky
-                    desetinacarka = CType(pdata(0).Substring(2), Integer)
-                    point = False
-                    ' po nastaveni prepareni protokolu na hmotnost
-                    sp.Write(cmdHmot)
+                    ' The first line of the reply, with its first two characters dropped, must be
+                    ' numeric. It becomes the number of decimal places, and clearing point makes every
+                    ' later reply parse as weight.
+                    If IsNumeric(pdata(0).Substring(2)) Then
+                        ' nastaveni metodou nastaveni carky
+                        desetinacarka = CType(pdata(0).Substring(2), Integer)
+                        point = False
+                        ' po nastaveni prepareni protokolu na hmotnost
+                        sp.Write(cmdHmot)
+                    End If
+
+                Else
+                    ' vyhazani ridici sekvence od vahy 
+                    Dim tmp1 As String = indata.Replace(Chr("&H11"), "")
+                    ' pokud vaha podporuje SICS protokol, tak musi vratit nazevjednotky hmotnosti, tento stav zde obchazime a prevadime si interne
+                    tmp1 = tmp1.Substring(1, 5)
+                    ' carka
+
+                    If desetinacarka > 0 Then
+                        ' The decimal comma is inserted at the place count read from the scale, e.g.
+                        ' "01234" with 2 places gives "012,34". CType then parses it by the current
+                        ' culture.
+                        tmp1 = tmp1.Substring(0, tmp1.Length - desetinacarka) & "," & tmp1.Substring(tmp1.Length - desetinacarka, desetinacarka)
+                    End If
+
+                    If IsNumeric(tmp1) Then
+                        Dim vh As String = tmp1 '0
+                        Dim jm As String = "kg" '1
+                        Invoke(New VahaDelegate(AddressOf upVaha), New Object() {CType(vh, Double)})
+                        Invoke(New VahaMJDelegate(AddressOf upVahaMJ), New Object() {jm})
+                    End If
                 End If
-
-            Else
-                ' vyhazani ridici sekvence od vahy 
-                Dim tmp1 As String = indata.Replace(Chr("&H11"), "")
-                ' pokud vaha podporuje SICS protokol, tak musi vratit nazevjednotky hmotnosti, tento stav zde obchazime a prevadime si interne
-                tmp1 = tmp1.Substring(1, 5)
-                ' carka
-
-                If desetinacarka > 0 Then
-                    ' The decimal comma is inserted at the place count read from the scale, e.g.
-                    ' "01234" with 2 places gives "012,34". CType then parses it by the current
-                    ' culture.
-                    tmp1 = tmp1.Substring(0, tmp1.Length - desetinacarka) & "," & tmp1.Substring(tmp1.Length - desetinacarka, desetinacarka)
-                End If
-
-                If IsNumeric(tmp1) Then
-                    Dim vh As String = tmp1 '0
-                    Dim jm As String = "kg" '1
-                    Invoke(New VahaDelegate(AddressOf upVaha), New Object() {CType(vh, Double)})
-                    Invoke(New VahaMJDelegate(AddressOf upVahaMJ), New Object() {jm})
-                End If
-            End If
+            Catch exp As Exception
+                Invoke(New MsgDelegate(AddressOf upMsg), New Object() {exp.Message})
+            End Try
         Else
 
             Try
@@ -732,9 +743,6 @@ Public Class Form1
             valEAN = EAN.Text
             valSkup = polskup.Text
             valPkg = polpack.Text
-            If valX > 3 Then valX = valX - xyzConst
-            If valY > 3 Then valY = valY - xyzConst
-            If valZ > 3 Then valZ = valZ - xyzConst
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Chyba")
             Exit Sub
@@ -766,15 +774,16 @@ Public Class Form1
             Dim tmp As WindowsApplication1.VolumetryService.ResultInfo = MyService.UpdateValues(valX, valY, valZ, valHm, valEAN, valSkup, valPkg)
             MyService.Close()
             ' A Nothing result stops here and nothing is logged locally. An exception does not
-            ' stop here: its message is stored in chyba, shown for 3 s, and the row is still
-            ' logged.
+            ' stop here: its message is stored in chyba, shown for 3 s unless another one is
+            ' still showing, and the row is still logged.
             If tmp Is Nothing Then
                 MsgBox("Chybná nebo žádná odpověď serveru", MsgBoxStyle.Critical, "Chyba komunikace")
                 Exit Sub
             End If
         Catch ex As Exception
             chyba = ex.Message
-            MessWorker1.RunWorkerAsync(ex.Message)
+            MyService.Abort()
+            If Not MessWorker1.IsBusy Then MessWorker1.RunWorkerAsync(ex.Message)
         End Try
 
         ' Ulozeni mereni

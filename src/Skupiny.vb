@@ -31,10 +31,10 @@ Public Class Skupiny
                 .Size = New Size(80, 80)
                 .FlatStyle = FlatStyle.Flat
                 .Location = New Point(posX, posY)
-                ' Wraps only after posX passes the panel width. With the 608-pixel panel, posX
-                ' reaches 640 after the eighth button, so eight 80-pixel buttons share a row.
+                ' Wraps when the next button would pass the panel width. With the 608-pixel
+                ' panel, seven 80-pixel buttons share a row; further rows scroll.
                 posX += 80
-                If posX > Panel1.Width Then
+                If posX + 80 > Panel1.Width Then
                     posX = 0
                     posY += 80
                 End If
@@ -54,6 +54,8 @@ Public Class Skupiny
     End Sub
 
     Private Sub Skupiny_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' ShowDialog clears the result set in New, so an empty list closes the dialog here.
+        If IsNothing(SkupArr) OrElse SkupArr.Length < 1 Then Me.DialogResult = Windows.Forms.DialogResult.Cancel
 
     End Sub
 

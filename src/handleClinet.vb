@@ -54,15 +54,18 @@ Class MyResponse
         Dim nbytes As Integer = 0
         RetVal = False
 
-        ' The loop ends only after a body is sent or an exception occurs. Any method other than
-        ' GET or POST reads again from the same socket.
+        ' The loop ends only after a body is sent, the client closes the connection or an
+        ' exception occurs. Any method other than GET or POST reads again from the same socket.
         While (Not RetVal = True)
             Try
 
                 nbytes += 1
 
                 Dim networkStream As NetworkStream = clientSocket.GetStream()
-                networkStream.Read(bytesFrom, 0, bytesFrom.Length)
+                If networkStream.Read(bytesFrom, 0, bytesFrom.Length) = 0 Then
+                    clientSocket.Close()
+                    Exit While
+                End If
 
                 dataFromClinet2 = System.Text.Encoding.ASCII.GetString(bytesFrom)
 

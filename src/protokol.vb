@@ -40,10 +40,11 @@ Public Class protokol
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "Chyba")
             End Try
-            conn.Close()
-            conn.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Chyba")
+        Finally
+            conn.Close()
+            conn.Dispose()
         End Try
         ' Reached after either catch, so the list always repaints.
         ucList.EndUpdate()

@@ -40,7 +40,7 @@ Public Class DeviceTests
             WaitUntil(Function() OnUI(f, Function() f.btn_send.Enabled))
             Click(f.btn_send)
             WaitUntil(Function() ServiceRecords().Length = recordCount + 1)
-            Assert.EndsWith(";8591234567893;246;116;3;2,5;K;KRT", ServiceRecords().Last())
+            Assert.EndsWith(";8591234567893;250;120;3;2,5;K;KRT", ServiceRecords().Last())
             CloseAll()
         Finally
             StopStub(devices)
@@ -155,6 +155,23 @@ Public Class DeviceTests
             send(scale, "ST,GS,+  1.0x0 kg" & vbCr)
             WaitUntil(Function() OnUI(f, Function() f.errMess.Text) <> "")
             Assert.Equal("0", OnUI(f, Function() f.hm_.Text))
+        End Using
+        ' APOST: a decimal-places reply and a weight reply too short to read are reported, and
+        ' the next weight is still read.
+        f = StartMain(0, 1)
+        Using scale As New IO.Ports.SerialPort("/tmp/dev-scale")
+            scale.Open()
+            scale.Write("1" & vbCr)
+            WaitUntil(Function() OnUI(f, Function() f.errMess.Text) <> "")
+            SetText(f.errMess, "")
+            scale.Write("DP3" & vbCr)
+            Threading.Thread.Sleep(1000)
+            scale.Write("+1" & vbCr)
+            WaitUntil(Function() OnUI(f, Function() f.errMess.Text) <> "")
+            scale.Write("+01250kg" & vbCr)
+            WaitUntil(Function() OnUI(f, Function() f.hm_.Text) = "1,250")
+            Threading.Thread.Sleep(500)
+            scale.DiscardInBuffer()
         End Using
         CloseAll()
     End Sub

@@ -8,6 +8,8 @@ Public Class HttpTests
         Using c As New TcpClient("localhost", 80)
             Dim b() As Byte = Encoding.ASCII.GetBytes(text)
             c.GetStream().Write(b, 0, b.Length)
+            c.Client.Shutdown(SocketShutdown.Send)
+            If Not c.Client.Poll(5000000, SelectMode.SelectRead) Then Return "no answer"
             Return New StreamReader(c.GetStream(), Encoding.UTF8).ReadToEnd()
         End Using
     End Function
@@ -44,6 +46,7 @@ Public Class HttpTests
         Dim f As Form1 = StartWithReadings()
         Assert.Contains("<message>404 Error</message>", Request("GET /jine.xml HTTP/1.1" & vbCrLf & vbCrLf))
         Assert.Equal("", Request("GET /read.xml" & vbCrLf & vbCrLf))
+        Assert.Equal("", Request("PUT /read.xml HTTP/1.1" & vbCrLf & vbCrLf))
         Assert.Contains("<value>1,250;300;200;150</value>", Request("GET /read.xml HTTP/1.1" & vbCrLf & vbCrLf))
         CloseAll()
     End Sub

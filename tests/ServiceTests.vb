@@ -1,5 +1,18 @@
 Public Class ServiceTests
 
+    ''' <summary>Every button of a long list lies within the list's width and scrolls into view.</summary>
+    Private Sub ChooseReachable(Of T As Form)(ByVal text As String)
+        Dim dlg As T = WaitFor(Of T)()
+        Dim list As Panel = OnUI(dlg, Function() CType(ButtonNamed(dlg, text).Parent, Panel))
+        For Each b As Button In OnUI(list, Function() list.Controls.Cast(Of Button)().ToArray())
+            Assert.True(OnUI(list, Function()
+                                       list.ScrollControlIntoView(b)
+                                       Return list.ClientRectangle.Contains(b.Bounds)
+                                   End Function), b.Text)
+        Next
+        Choose(Of T)(text)
+    End Sub
+
     <Fact>
     Public Sub Hledat_ShowsNameAndOffersGroupsAndPackaging()
         Dim service As Process = StartService()
@@ -9,6 +22,10 @@ Public Class ServiceTests
             LookUp(f, "8594001234567", "B2", "PAL")
             WaitUntil(Function() OnUI(f, Function() f.btn_send.Enabled))
             Assert.Equal({"Rychlovarná konvice 1,7 l", "B2", "PAL"}, OnUI(f, Function() {f.polname.Text, f.polskup.Text, f.polpack.Text}))
+            LookUp(f, "8590000000015")
+            ChooseReachable(Of Skupiny)("S40")
+            ChooseReachable(Of Baleni)("B40")
+            Assert.Equal({"S40", "B40"}, OnUI(f, Function() {f.polskup.Text, f.polpack.Text}))
             CloseAll()
         Finally
             StopStub(service)
@@ -31,8 +48,8 @@ Public Class ServiceTests
             SetText(f.hm_, "0,125")
             Click(f.btn_send)
             WaitUntil(Function() Rows().Count = rowCount + 1)
-            Assert.EndsWith(";4006381333931;300;200,5;2;0,125;A1;OBL", ServiceRecords()(recordCount))
-            Assert.Equal("4006381333931;Zvýrazňovač žlutý;A1;300;200,5;2;0,125;;OBL", Rows().Last())
+            Assert.EndsWith(";4006381333931;304;204,5;2;0,125;A1;OBL", ServiceRecords()(recordCount))
+            Assert.Equal("4006381333931;Zvýrazňovač žlutý;A1;304;204,5;2;0,125;;OBL", Rows().Last())
             Assert.Equal({"", "", "", "OBL"}, OnUI(f, Function() {f.EAN.Text, f.polname.Text, f.polskup.Text, f.polpack.Text}))
             Assert.False(OnUI(f, Function() f.btn_send.Enabled))
             CloseAll()
