@@ -31,7 +31,7 @@ Public Class Konfigurace
     End Sub
 
     ''' <summary>
-    ''' Fyzická MAC adresa tohoto počítače.
+    ''' Fyzická MAC adresa tohoto počítače, bez síťové karty jeho název.
     ''' </summary>
     Public Shared ReadOnly Property FyMacAddr As String
         Get
@@ -39,7 +39,7 @@ Public Class Konfigurace
                 Dim mac As String = nic.GetPhysicalAddress().ToString()
                 If nic.NetworkInterfaceType <> NetworkInterfaceType.Loopback And mac.Trim("0"c) <> "" Then Return mac
             Next
-            Return ""
+            Return Environment.MachineName
         End Get
     End Property
 

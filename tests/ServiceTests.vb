@@ -25,7 +25,8 @@ Public Class ServiceTests
             LookUp(f, "8590000000015")
             ChooseReachable(Of Skupiny)("S40")
             ChooseReachable(Of Baleni)("B40")
-            Assert.Equal({"S40", "B40"}, OnUI(f, Function() {f.polskup.Text, f.polpack.Text}))
+            WaitUntil(Function() OnUI(f, Function() f.polpack.Text = "B40"))
+            Assert.Equal("S40", OnUI(f, Function() f.polskup.Text))
             CloseAll()
         Finally
             StopStub(service)

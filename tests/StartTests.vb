@@ -26,7 +26,7 @@ Public Class StartTests
                                                End Sub)
             Answer("trial verze již vypršela")
             Dim lic As Licence = WaitFor(Of Licence)()
-            Assert.NotEqual("", OnUI(lic, Function() lic.klic.Text))
+            WaitUntil(Function() OnUI(lic, Function() lic.klic.Text) <> "")
             For Each code As String In {"", "QUJDRA==", "není kód"}
                 SetText(lic.kod, code)
                 Click(lic.btn_send)
