@@ -2,8 +2,20 @@ Imports Npgsql
 
 Public Class ProtokolTests
 
+    ''' <summary>Deletes the rows this test writes, also those a stopped run left.</summary>
+    Private Sub DeleteTestRows()
+        Using conn As New NpgsqlConnection(database.ConnString)
+            conn.Open()
+            Using cmd As New NpgsqlCommand("DELETE FROM volumetrie WHERE datum >= @d", conn)
+                cmd.Parameters.AddWithValue("@d", New Date(2030, 1, 1))
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Protokol_ListsRowsNewestFirst_AndKonecClosesIt()
+        DeleteTestRows()
         Using conn As New NpgsqlConnection(database.ConnString)
             conn.Open()
             For Each d As Date In {New Date(2030, 1, 2, 8, 0, 0), New Date(2030, 1, 3, 9, 30, 0)}
@@ -23,12 +35,6 @@ Public Class ProtokolTests
         Assert.Equal("E2 Lampa", second)
         Click(p.Button4)
         Assert.True(ui.Join(10000))
-        Using conn As New NpgsqlConnection(database.ConnString)
-            conn.Open()
-            Using cmd As New NpgsqlCommand("DELETE FROM volumetrie WHERE datum >= @d", conn)
-                cmd.Parameters.AddWithValue("@d", New Date(2030, 1, 1))
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        DeleteTestRows()
     End Sub
 End Class

@@ -1,14 +1,13 @@
 Public Class ServiceTests
 
-    ''' <summary>Every button of a long list lies within the list's width and scrolls into view.</summary>
+    ''' <summary>Every button of a long list lies within the list's width and within the height it
+    ''' scrolls through. The test doesn't scroll: under Mono a scroll waits for an X event that
+    ''' another window's thread may have taken.</summary>
     Private Sub ChooseReachable(Of T As Form)(ByVal text As String)
         Dim dlg As T = WaitFor(Of T)()
         Dim list As Panel = OnUI(dlg, Function() CType(ButtonNamed(dlg, text).Parent, Panel))
         For Each b As Button In OnUI(list, Function() list.Controls.Cast(Of Button)().ToArray())
-            Assert.True(OnUI(list, Function()
-                                       list.ScrollControlIntoView(b)
-                                       Return list.ClientRectangle.Contains(b.Bounds)
-                                   End Function), b.Text)
+            Assert.True(OnUI(list, Function() b.Left >= 0 AndAlso b.Right <= list.ClientSize.Width AndAlso b.Bottom <= list.DisplayRectangle.Bottom), b.Text)
         Next
         Choose(Of T)(text)
     End Sub
