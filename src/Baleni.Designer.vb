@@ -71,7 +71,7 @@ Partial Class Baleni
         Me.Controls.Add(Me.Button3)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Name = "Skupiny"
+        Me.Name = "Baleni"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Skupiny"
         Me.ResumeLayout(False)

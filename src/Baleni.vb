@@ -1,5 +1,5 @@
 ''' <summary>
-''' Formulář pro výběr jaký produkt chce zvážit.
+''' Formulář pro výběr balení zboží.
 ''' </summary>
 Public Class Baleni
     Private PackArr() As String
@@ -51,7 +51,7 @@ Public Class Baleni
             Me.DialogResult = Windows.Forms.DialogResult.OK
         End If
     End Sub
-    Private Sub Skupiny_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Baleni_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' ShowDialog clears the result set in New, so an empty list closes the dialog here.
         If PackArr Is Nothing OrElse PackArr.Length < 1 Then Me.DialogResult = Windows.Forms.DialogResult.Cancel
 
