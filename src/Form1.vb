@@ -309,7 +309,7 @@ Public Class Form1
 
                 Else
                     ' vyhazani ridici sekvence od vahy 
-                    Dim tmp1 As String = indata.Replace(Chr("&H11"), "")
+                    Dim tmp1 As String = indata.Replace(Chr(&H11), "")
                     ' pokud vaha podporuje SICS protokol, tak musi vratit nazevjednotky hmotnosti, tento stav zde obchazime a prevadime si interne
                     tmp1 = tmp1.Substring(1, 5)
                     ' carka
@@ -686,14 +686,13 @@ Public Class Form1
     Friend WithEvents ScaleSerial As SerialPort
 
     ''' <summary>
-    ''' cmdHmot and cmdStat hold the same four characters. Chr accepts the "&amp;H.." strings
-    ''' through implicit string-to-integer conversion.
+    ''' cmdHmot and cmdStat hold the same four characters.
     ''' </summary>
-    Private cmdHmot = Chr("&H23") & Chr("&H00") & Chr("&H10") & Chr("&H0A")
-    Private cmdCarka = Chr("&H23") & Chr("&H0") & Chr("&H1C") & Chr("&H0A")
-    Private cmdZero = Chr("&H23") & Chr("&H00") & Chr("&H14") & Chr("&H0A")
-    Private cmdTare = Chr("&H23") & Chr("&H00") & Chr("&H20") & Chr("&H0A")
-    Private cmdStat = Chr("&H23") & Chr("&H00") & Chr("&H10") & Chr("&H0A")
+    Private cmdHmot = Chr(&H23) & Chr(&H00) & Chr(&H10) & Chr(&H0A)
+    Private cmdCarka = Chr(&H23) & Chr(&H0) & Chr(&H1C) & Chr(&H0A)
+    Private cmdZero = Chr(&H23) & Chr(&H00) & Chr(&H14) & Chr(&H0A)
+    Private cmdTare = Chr(&H23) & Chr(&H00) & Chr(&H20) & Chr(&H0A)
+    Private cmdStat = Chr(&H23) & Chr(&H00) & Chr(&H10) & Chr(&H0A)
 
     Private desetinacarka As Integer = 0
 
