@@ -309,23 +309,21 @@ Public Class Form1
 
                 Else
                     ' vyhazani ridici sekvence od vahy 
-                    Dim tmp1 As String = indata.Replace(Chr(&H11), "")
+                    Dim hmotnost As String = indata.Replace(Chr(&H11), "")
                     ' pokud vaha podporuje SICS protokol, tak musi vratit nazevjednotky hmotnosti, tento stav zde obchazime a prevadime si interne
-                    tmp1 = tmp1.Substring(1, 5)
+                    hmotnost = hmotnost.Substring(1, 5)
                     ' carka
 
                     If desetinacarka > 0 Then
                         ' The decimal comma is inserted at the place count read from the scale, e.g.
                         ' "01234" with 2 places gives "012,34". CType then parses it by the current
                         ' culture.
-                        tmp1 = tmp1.Substring(0, tmp1.Length - desetinacarka) & "," & tmp1.Substring(tmp1.Length - desetinacarka, desetinacarka)
+                        hmotnost = hmotnost.Substring(0, hmotnost.Length - desetinacarka) & "," & hmotnost.Substring(hmotnost.Length - desetinacarka, desetinacarka)
                     End If
 
-                    If IsNumeric(tmp1) Then
-                        Dim vh As String = tmp1 '0
-                        Dim jm As String = "kg" '1
-                        Invoke(New VahaDelegate(AddressOf upVaha), New Object() {CType(vh, Double)})
-                        Invoke(New VahaMJDelegate(AddressOf upVahaMJ), New Object() {jm})
+                    If IsNumeric(hmotnost) Then
+                        Invoke(New VahaDelegate(AddressOf upVaha), New Object() {CType(hmotnost, Double)})
+                        Invoke(New VahaMJDelegate(AddressOf upVahaMJ), New Object() {"kg"})
                     End If
                 End If
             Catch exp As Exception
@@ -358,18 +356,15 @@ Public Class Form1
                             ' Spaces, '+' and the unit are stripped and '.' becomes ',', e.g. "+
                             ' 1.234 kg" gives "1,234" and "kg".
                             Dim per() As String = Split(rArr(2), " ")
-                            Dim jdd As String = per(per.Length - 1)
-                            Dim dddd = rArr(2).Replace(" ", "").Replace("+", "").Replace(".", ",").Replace(jdd, "")
+                            Dim jednotka As String = per(per.Length - 1)
+                            Dim hmotnost = rArr(2).Replace(" ", "").Replace("+", "").Replace(".", ",").Replace(jednotka, "")
 
-                            Dim vh As String = dddd '0
-                            Dim jm As String = jdd '1
-
-                            Invoke(New VahaDelegate(AddressOf upVaha), New Object() {CType(vh, Double)})
-                            Invoke(New VahaMJDelegate(AddressOf upVahaMJ), New Object() {jdd})
+                            Invoke(New VahaDelegate(AddressOf upVaha), New Object() {CType(hmotnost, Double)})
+                            Invoke(New VahaMJDelegate(AddressOf upVahaMJ), New Object() {jednotka})
 
 
                             ' pokud je vaha v nule, preni hmotnost
-                            If CType(dddd, Double) < 0.01 Then
+                            If CType(hmotnost, Double) < 0.01 Then
                                 inWork = False
                             Else
                                 If rArr(0) = "ST" Then
@@ -581,7 +576,7 @@ Public Class Form1
     ''' Uppercases, then removes spaces, commas and the letters A to Z only, e.g. "+ 1.234 kg" gives
     ''' "+1.234" and "1,234" gives "1234".
     ''' </summary>
-    Private Function RemoveAplhaChars(ByVal str As String) As String
+    Private Function RemoveAlphaChars(ByVal str As String) As String
         Dim s As String = ""
         s = str.ToUpper
         s = s.Replace(" ", "")
@@ -638,11 +633,11 @@ Public Class Form1
                                     Dim hodnota As String = vh(2)
                                     ' The last two characters of the value field are shown as the
                                     ' unit.
-                                    Dim vaha As String = hodnota.Substring(hodnota.Length - 2)
+                                    Dim jednotka As String = hodnota.Substring(hodnota.Length - 2)
 
-                                    If IsNumeric(RemoveAplhaChars(hodnota).Trim.Replace(".", ",")) Then
-                                        Invoke(New VahaDelegate(AddressOf upVaha), New Object() {CType(RemoveAplhaChars(hodnota).Trim.Replace(".", ","), Double)})
-                                        Invoke(New VahaMJDelegate(AddressOf upVahaMJ), New Object() {vaha})
+                                    If IsNumeric(RemoveAlphaChars(hodnota).Trim.Replace(".", ",")) Then
+                                        Invoke(New VahaDelegate(AddressOf upVaha), New Object() {CType(RemoveAlphaChars(hodnota).Trim.Replace(".", ","), Double)})
+                                        Invoke(New VahaMJDelegate(AddressOf upVahaMJ), New Object() {jednotka})
                                     End If
                                 Catch ex As Exception
                                     Invoke(New MsgDelegate(AddressOf upMsg), New Object() {ex.Message})
