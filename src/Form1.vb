@@ -946,7 +946,7 @@ Public Class Form1
                     End Try
                     Console.WriteLine("Client No:" & Convert.ToString(counter) & " started!")
                     Dim mre As ManualResetEvent = New ManualResetEvent(False)
-                    Dim hClient As New handleClinet(mre)
+                    Dim hClient As New handleClient(mre)
                     hClient.startClient(Clitcp, Convert.ToString(counter))
 
                 Loop While True

@@ -3,7 +3,7 @@ Imports System.Text
 Imports System
 Imports System.Threading
 
-Public Class handleClinet
+Public Class handleClient
     Dim clientSocket As TcpClient
     Dim clNo As String
     Dim doneEvn As ManualResetEvent
@@ -14,9 +14,9 @@ Public Class handleClinet
     ''' <summary>
     ''' Odpověď klientovi běží ve vlastním vlákně; po ní se nastaví doneEvn.
     ''' </summary>
-    Public Sub startClient(ByVal inClientSocket As TcpClient, ByVal clineNo As String)
+    Public Sub startClient(ByVal inClientSocket As TcpClient, ByVal clientNo As String)
         Me.clientSocket = inClientSocket
-        Me.clNo = clineNo
+        Me.clNo = clientNo
         Dim resp As New MyResponse(doneEvn)
         resp.clientSocket = clientSocket
         resp.clientNo = clNo
@@ -49,9 +49,8 @@ Class MyResponse
         ' An upper bound of 10024 gives 10025 bytes. Each pass makes one Read, so only the first
         ' chunk received is parsed.
         Dim bytesFrom() As Byte = New [Byte](10024) {}
-        Dim dataFromClinet2 As String
+        Dim dataFromClient As String
         Dim sendBytes() As Byte
-        Dim nbytes As Integer = 0
         RetVal = False
 
         ' The loop ends only after a body is sent, the client closes the connection or an
@@ -59,19 +58,17 @@ Class MyResponse
         While (Not RetVal = True)
             Try
 
-                nbytes += 1
-
                 Dim networkStream As NetworkStream = clientSocket.GetStream()
                 If networkStream.Read(bytesFrom, 0, bytesFrom.Length) = 0 Then
                     clientSocket.Close()
                     Exit While
                 End If
 
-                dataFromClinet2 = System.Text.Encoding.ASCII.GetString(bytesFrom)
+                dataFromClient = System.Text.Encoding.ASCII.GetString(bytesFrom)
 
                 ' Passing vbCrLf here splits on its first character, the carriage return, so
                 ' element 0 is the request line without its line ending.
-                Dim dt As String = dataFromClinet2.Split(vbCrLf)(0)
+                Dim dt As String = dataFromClient.Split(vbCrLf)(0)
                 Dim method() As String = dt.Split(" ")
                 Dim sMethod As String = method(0)
                 ' A request line with fewer than three space-separated parts throws here. The
@@ -96,7 +93,7 @@ Class MyResponse
                     End If
 
                     ' Webové Ui - pages response data
-                    Dim ServerResponce As String = "HTTP/1.1 200 OK"
+                    Dim ServerResponse As String = "HTTP/1.1 200 OK"
                     Dim ContentMime As String = "text/xml"
                     Dim rContent As String = "<?xml version=""1.0"" encoding=""UTF-8""?><data><message>404 Error</message><value>0</value></data>"
 
@@ -110,21 +107,21 @@ Class MyResponse
                         End Select
 
                     Catch ex As Exception
-                        ServerResponce = "HTTP/1.1 404 Not Found"
+                        ServerResponse = "HTTP/1.1 404 Not Found"
                         ContentMime = "text/html"
                         rContent = "<?xml version=""1.0"" encoding=""UTF-8""?><data><message>404 Error: " + ex.Message + "</message><value>0</value></data>"
                     End Try
 
-                    Dim respArr As String = ServerResponce + vbCrLf
-                    respArr += "Server: EVNOVO APP HTTP SERVER" + vbCrLf
-                    respArr += "Content-Type: " + ContentMime + vbCrLf
-                    respArr += "Accept-Ranges: bytes" + vbCrLf
+                    Dim respHeader As String = ServerResponse + vbCrLf
+                    respHeader += "Server: EVNOVO APP HTTP SERVER" + vbCrLf
+                    respHeader += "Content-Type: " + ContentMime + vbCrLf
+                    respHeader += "Accept-Ranges: bytes" + vbCrLf
                     ' Content-Length counts the UTF-8 bytes of the body, the same encoding used to
                     ' send it below. A character count would differ for non-ASCII text such as a
                     ' culture-formatted date.
-                    respArr += "Content-Length: " + CStr(Encoding.UTF8.GetBytes(rContent).Length) + vbCrLf + vbCrLf
+                    respHeader += "Content-Length: " + CStr(Encoding.UTF8.GetBytes(rContent).Length) + vbCrLf + vbCrLf
 
-                    sendBytes = Encoding.UTF8.GetBytes(respArr)
+                    sendBytes = Encoding.UTF8.GetBytes(respHeader)
                     networkStream.Write(sendBytes, 0, sendBytes.Length)
                     networkStream.Flush()
 
