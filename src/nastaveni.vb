@@ -1,42 +1,41 @@
 Public Class nastaveni
     Private Sub nastaveni_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim i As Integer = 0
-        Dim pos1 As Integer = 0
-        Dim pos2 As Integer = 0
-        Dim k As String
-        Dim l As String
+        Dim scaleIndex As Integer = 0
+        Dim volIndex As Integer = 0
+        Dim scalePort As String
+        Dim volPort As String
         Dim pocitadlo As Integer = 0
-        k = Konfigurace.getKonf("ComVaha")
-        l = Konfigurace.getKonf("ComVolu")
-        Dim m As String = Konfigurace.getKonf("Cidlo")
-        Dim n As String = Konfigurace.getKonf("Proto")
+        scalePort = Konfigurace.getKonf("ComVaha")
+        volPort = Konfigurace.getKonf("ComVolu")
+        Dim typ As String = Konfigurace.getKonf("Cidlo")
+        Dim proto As String = Konfigurace.getKonf("Proto")
         For Each sp As String In My.Computer.Ports.SerialPortNames
             ComVaha.Items.Add(sp)
             ComVolu.Items.Add(sp)
             ' A saved port that is no longer present leaves the first port selected.
-            If sp = k Then
-                pos1 = pocitadlo
+            If sp = scalePort Then
+                scaleIndex = pocitadlo
             End If
-            If sp = l Then
-                pos2 = pocitadlo
+            If sp = volPort Then
+                volIndex = pocitadlo
             End If
             pocitadlo += 1
         Next
         ' With no serial ports the lists are empty, and setting SelectedIndex 0 would throw.
         If pocitadlo > 0 Then
-            ComVaha.SelectedIndex = pos1
-            ComVolu.SelectedIndex = pos2
+            ComVaha.SelectedIndex = scaleIndex
+            ComVolu.SelectedIndex = volIndex
         End If
 
         ' Sensor and protocol are saved as list indexes, so reordering the designer items changes
         ' what stored values mean.
-        If IsNumeric(m) Then
-            cidlo.SelectedIndex = m
+        If IsNumeric(typ) Then
+            cidlo.SelectedIndex = typ
         Else
             cidlo.SelectedIndex = 0
         End If
-        If IsNumeric(n) Then
-            ProtoC.SelectedIndex = n
+        If IsNumeric(proto) Then
+            ProtoC.SelectedIndex = proto
         Else
             ProtoC.SelectedIndex = 0
         End If
