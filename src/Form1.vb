@@ -151,7 +151,7 @@ Public Class Form1
         t.Start()
 
         Dim typ As String = Konfigurace.getKonf("Cidlo")
-        ' nacteni typu vahy
+        ' nacteni typu cidla
         If IsNumeric(typ) Then
             TypCidla = CType(typ, Integer)
         End If
