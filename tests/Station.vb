@@ -94,18 +94,6 @@ Public Module Station
         Return Nothing
     End Function
 
-    ''' <summary>Reads away what a stopped device left on its port for the next window.</summary>
-    Private Sub Drain(ByVal port As String)
-        Using sp As New IO.Ports.SerialPort(port)
-            sp.Open()
-            For i As Integer = 1 To 20
-                Thread.Sleep(300)
-                If sp.BytesToRead = 0 Then Exit For
-                sp.DiscardInBuffer()
-            Next
-        End Using
-    End Sub
-
     ''' <summary>Looks the EAN up (Hledat) and picks a group and a packaging in the dialogs.</summary>
     Public Sub LookUp(ByVal f As Form1, ByVal ean As String, Optional ByVal group As String = Nothing, Optional ByVal pack As String = Nothing)
         SetText(f.EAN, ean)
@@ -210,8 +198,6 @@ Public Module Station
     Public Sub StopStub(ByVal p As Process)
         If Not p.HasExited Then p.Kill()
         p.WaitForExit()
-        Drain(VolPort)
-        Drain(ScalePort)
     End Sub
 
     Public Function StartService() As Process
