@@ -27,7 +27,7 @@ int open(const char *path, int flags, ...)
     if (!real_open)
         real_open = (int (*)(const char *, int, ...))dlsym(RTLD_NEXT, "open");
     fd = real_open(path, flags, mode);
-    if (fd >= 0 && isatty(fd) && (name = ttyname(fd)) && strncmp(name, "/dev/pts/", 9) == 0)
+    if (fd >= 0 && (name = ttyname(fd)) && strncmp(name, "/dev/pts/", 9) == 0)
         tcflush(fd, TCIFLUSH);
     return fd;
 }
