@@ -22,7 +22,7 @@ int open(const char *path, int flags, ...)
     char *name;
 
     va_start(ap, flags);
-    mode = (flags & (O_CREAT | O_TMPFILE)) ? va_arg(ap, int) : 0;
+    mode = ((flags & O_CREAT) || (flags & O_TMPFILE) == O_TMPFILE) ? va_arg(ap, int) : 0;
     va_end(ap);
     if (!real_open)
         real_open = (int (*)(const char *, int, ...))dlsym(RTLD_NEXT, "open");
